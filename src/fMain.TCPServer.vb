@@ -1,0 +1,69 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports System.Xml.Linq
+
+Partial Public Class fMain
+    Private Async Sub ThTCP_Sub()
+        tokenSource = New CancellationTokenSource()
+
+        listener = New TcpListener(IPAddress.Any, portNumber)
+        listener.Start()
+
+        Do
+            Try
+                Dim newTcpClient = Await listener.AcceptTcpClientAsync()
+                Dim client = New ConnectedClient(newTcpClient)
+                ClientBindingSource.Add(client)
+                client.Task = ProcessClientAsync(client, tokenSource.Token)
+                clientTasks.Add(client.Task)
+            Catch ex As ObjectDisposedException
+                Exit Do
+            End Try
+        Loop
+
+        For i = clients.Count - 1 To 0 Step -1
+            clients(i).TcpClient.Close()
+        Next i
+        Await Task.WhenAll(clientTasks)
+
+        tokenSource.Dispose()
+    End Sub
+
+    Private Async Function ProcessClientAsync(client As ConnectedClient, cancel As CancellationToken) As Task
+        Try
+            Using stream = client.TcpClient.GetStream()
+                Dim bytes = New Byte(client.TcpClient.ReceiveBufferSize - 1) {}
+                Dim bytesRead = 1
+
+                While bytesRead > 0
+                    bytesRead = Await stream.ReadAsync(bytes, 0, bytes.Length, cancel)
+                    client.AppendData(bytes, bytesRead)
+                    CSerialization.FromXElement(Profile, XElement.Parse(client.Text))
+                    RefreshTime()
+                    If ClientBindingSource.Current Is Nothing Then Continue While
+                    Dim source As ConnectedClient = DirectCast(ClientBindingSource.Current, ConnectedClient)
+                    Dim Stream2 As NetworkStream = client.TcpClient.GetStream
+                    Dim Xmsg As XMessage = Nothing
+
+                    If Profile.StartTime = "24:00:00" Then
+                        Xmsg = New XMessage(<TextMessage text1="PROCEDURE STOPPED"/>)
+                    Else
+                        Xmsg = New XMessage(<TextMessage text1="ACK"/>)
+                    End If
+                    Dim BXmsg As Byte() = Xmsg.ToByteArray
+                    Await Stream2.WriteAsync(BXmsg, 0, BXmsg.Length)
+                End While
+            End Using
+
+        Catch ex As OperationCanceledException
+        Catch ex As ObjectDisposedException
+        Catch ex As IO.IOException
+
+        Finally
+            client.TcpClient.Close()
+            ClientBindingSource.Remove(client)
+            clientTasks.Remove(client.Task)
+        End Try
+    End Function
+End Class
