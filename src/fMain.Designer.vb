@@ -181,7 +181,6 @@ Partial Class fMain
         Me.NupFontBig.Size = New System.Drawing.Size(40, 27)
         Me.NupFontBig.TabIndex = 130
         Me.NupFontBig.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.NupFontBig.Value = New Decimal(New Integer() {24, 0, 0, 0})
         '
         'NupFontSmall
         '
@@ -192,7 +191,6 @@ Partial Class fMain
         Me.NupFontSmall.Size = New System.Drawing.Size(40, 27)
         Me.NupFontSmall.TabIndex = 131
         Me.NupFontSmall.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.NupFontSmall.Value = New Decimal(New Integer() {12, 0, 0, 0})
         '
         'Label1
         '

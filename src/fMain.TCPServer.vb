@@ -38,6 +38,7 @@ Partial Public Class fMain
 
                 While bytesRead > 0
                     bytesRead = Await stream.ReadAsync(bytes, 0, bytes.Length, cancel)
+                    If bytesRead = 0 Then Exit While
                     client.AppendData(bytes, bytesRead)
                     CSerialization.FromXElement(Profile, XElement.Parse(client.Text))
                     RefreshTime()

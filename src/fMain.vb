@@ -31,7 +31,7 @@ Public Class fMain
             My.Settings.Save()
         End If
         If My.Settings.LogoPath = "" Then
-            My.Settings.LogoPath = Application.StartupPath & "\Pictures\LOGO.png"
+            My.Settings.LogoPath = IO.Path.Combine(Application.StartupPath, "Pictures", "LOGO.png")
         End If
         My.Settings.Save()
         pbImage.ImageLocation = My.Settings.LogoPath
