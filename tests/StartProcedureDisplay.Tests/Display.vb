@@ -6,18 +6,21 @@ Imports System.Text
 ''' </summary>
 Friend Module Display
 
-    Function Start() As fMain
+    ''' <summary>Shows a real fMain, connects a controller to it, runs the test, and ends with EXIT.</summary>
+    Sub WithDisplay(Test As Action(Of fMain, TcpClient))
         Dim Form As New fMain
         Form.Show()
-        Return Form
-    End Function
-
-    ''' <summary>EXIT, once the server has seen the controller go.</summary>
-    Sub [Exit](Form As fMain)
-        Pump(Function() Form.ClientBindingSource.Count = 0)
-        Pump(Function() False, 0.1)
-        Form.bExit.PerformClick()
-        Pump(Function() False, 0.2)
+        Try
+            Using Controller = Connect()
+                Test(Form, Controller)
+            End Using
+        Finally
+            ' EXIT once the server has seen the controller go.
+            Pump(Function() Form.ClientBindingSource.Count = 0)
+            Pump(Function() False, 0.1)
+            Form.bExit.PerformClick()
+            Pump(Function() False, 0.2)
+        End Try
     End Sub
 
     ''' <summary>Handles the form's messages and timers until the condition holds or the time is up.</summary>
