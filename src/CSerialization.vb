@@ -14,6 +14,7 @@ Public Module CSerialization
 
             sw.Close()
         Catch ex As Exception
+            Throw
         Finally
             If sw IsNot Nothing Then sw.Close()
         End Try
@@ -51,7 +52,7 @@ Public Module CSerialization
 
         xs.Serialize(sw, obj)
 
-        Return XElement.Parse(System.Text.Encoding.ASCII.GetString(ms.ToArray))
+        Return XElement.Parse(System.Text.Encoding.UTF8.GetString(ms.ToArray))
 
     End Function
 

@@ -8,8 +8,9 @@ Public Class ConnectedClient
     Public ReadOnly Property TcpClient As TcpClient
     Public ReadOnly Property Id As String
     Public Property Task As Task
-    ' The text of the last read: each document on an open connection is parsed on its own.
+    ' The text read since the last whole document: a document may come in several reads.
     Public ReadOnly Property Text As String = ""
+    Private ReadOnly Decoder As Decoder = Encoding.UTF8.GetDecoder
 
     Public Sub New(client As TcpClient)
         TcpClient = client
@@ -17,6 +18,12 @@ Public Class ConnectedClient
     End Sub
 
     Public Sub AppendData(bytes As Byte(), count As Integer)
-        _Text = Encoding.UTF8.GetString(bytes, 0, count)
+        Dim chars(Decoder.GetCharCount(bytes, 0, count) - 1) As Char
+        Decoder.GetChars(bytes, 0, count, chars, 0)
+        _Text &= New String(chars)
+    End Sub
+
+    Public Sub ClearData()
+        _Text = ""
     End Sub
 End Class

@@ -14,18 +14,24 @@ Partial Public Class fMain
             Try
                 Dim newTcpClient = Await listener.AcceptTcpClientAsync()
                 Dim client = New ConnectedClient(newTcpClient)
-                ClientBindingSource.Add(client)
-                client.Task = ProcessClientAsync(client, tokenSource.Token)
-                clientTasks.Add(client.Task)
+                SyncLock clientTasks
+                    ClientBindingSource.Add(client)
+                    client.Task = ProcessClientAsync(client, tokenSource.Token)
+                    clientTasks.Add(client.Task)
+                End SyncLock
             Catch ex As ObjectDisposedException
                 Exit Do
             End Try
         Loop
 
-        For i = clients.Count - 1 To 0 Step -1
-            clients(i).TcpClient.Close()
-        Next i
-        Await Task.WhenAll(clientTasks)
+        Dim allTasks As Task
+        SyncLock clientTasks
+            For i = clients.Count - 1 To 0 Step -1
+                clients(i).TcpClient.Close()
+            Next i
+            allTasks = Task.WhenAll(clientTasks)
+        End SyncLock
+        Await allTasks
 
         tokenSource.Dispose()
     End Sub
@@ -40,7 +46,14 @@ Partial Public Class fMain
                     bytesRead = Await stream.ReadAsync(bytes, 0, bytes.Length, cancel)
                     If bytesRead = 0 Then Exit While
                     client.AppendData(bytes, bytesRead)
-                    CSerialization.FromXElement(Profile, XElement.Parse(client.Text))
+                    Dim Xe As XElement
+                    Try
+                        Xe = XElement.Parse(client.Text)
+                    Catch ex As Xml.XmlException
+                        Continue While 'the rest of the document is still to come
+                    End Try
+                    client.ClearData()
+                    CSerialization.FromXElement(Profile, Xe)
                     RefreshTime()
                     If ClientBindingSource.Current Is Nothing Then Continue While
                     Dim source As ConnectedClient = DirectCast(ClientBindingSource.Current, ConnectedClient)
@@ -63,8 +76,10 @@ Partial Public Class fMain
 
         Finally
             client.TcpClient.Close()
-            ClientBindingSource.Remove(client)
-            clientTasks.Remove(client.Task)
+            SyncLock clientTasks
+                ClientBindingSource.Remove(client)
+                clientTasks.Remove(client.Task)
+            End SyncLock
         End Try
     End Function
 End Class

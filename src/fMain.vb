@@ -241,7 +241,7 @@ Public Class fMain
 
     Private Sub BuChangeLogo_Click(sender As Object, e As EventArgs) Handles BuChangeLogo.Click
         ofdLogo.InitialDirectory = Application.StartupPath & "\Pictures\"
-        ofdLogo.ShowDialog()
+        If ofdLogo.ShowDialog() <> DialogResult.OK Then Exit Sub
         My.Settings.LogoPath = ofdLogo.FileName
         My.Settings.Save()
         pbImage.ImageLocation = My.Settings.LogoPath
@@ -260,11 +260,15 @@ Public Class fMain
             If Not e.State = DrawItemState.NoFocusRect And Not e.State = DrawItemState.ComboBoxEdit Then
                 e.Graphics.FillRectangle(Brushes.Black, rect)
             Else
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(64, 64, 64)), rect)
+                Using GreyBrush As New SolidBrush(Color.FromArgb(64, 64, 64))
+                    e.Graphics.FillRectangle(GreyBrush, rect)
+                End Using
             End If
             Dim itemText As String = sender.Items(e.Index)
             Dim itemBrush As Brush = Brushes.White
-            e.Graphics.DrawString(itemText, New Font(itemText, CType(sender.Font.Size, Single), FontStyle.Regular), itemBrush, rect.X, rect.Y)
+            Using itemFont As New Font(itemText, CType(sender.Font.Size, Single), FontStyle.Regular)
+                e.Graphics.DrawString(itemText, itemFont, itemBrush, rect.X, rect.Y)
+            End Using
         End If
     End Sub
 
@@ -304,6 +308,7 @@ Public Class fMain
     End Sub
 
     Private Sub ChangeFont()
+        Dim OldTitleFont As Font = TitleFont, OldPitClosedFont As Font = PitClosedFont
         TitleFont = New Font(My.Settings.Font, My.Settings.FontSizeBig, FontStyle.Regular, GraphicsUnit.Point)
         PitClosedFont = New Font(My.Settings.Font, My.Settings.FontSizeSmall, FontStyle.Regular, GraphicsUnit.Point)
 
@@ -315,6 +320,8 @@ Public Class fMain
                 CountDown(I).lPitClosed.Font = PitClosedFont
             End If
         Next
+        OldTitleFont?.Dispose()
+        OldPitClosedFont?.Dispose()
     End Sub
 
     Private Sub ChangeColor()

@@ -44,11 +44,14 @@ Friend Module Display
         Return Controller
     End Function
 
-    ''' <summary>Sends the profile as the controller does and returns the display's reply.</summary>
-    Function Send(Controller As TcpClient, Profile As CProfile) As String
+    ''' <summary>Sends the profile as the controller does, in two parts when Split, and returns the display's reply.</summary>
+    Function Send(Controller As TcpClient, Profile As CProfile, Optional Split As Boolean = False) As String
         Dim Bytes As Byte() = Encoding.UTF8.GetBytes(CSerialization.ToXElement(Profile).ToString)
         Dim Stream As NetworkStream = Controller.GetStream
-        Stream.Write(Bytes, 0, Bytes.Length)
+        Dim Half As Integer = If(Split, Bytes.Length \ 2, 0)
+        Stream.Write(Bytes, 0, Half)
+        Pump(Function() False, If(Split, 0.3, 0))
+        Stream.Write(Bytes, Half, Bytes.Length - Half)
         Dim Reply(4095) As Byte
         Dim Read = Stream.ReadAsync(Reply, 0, Reply.Length)
         Pump(Function() Read.IsCompleted)

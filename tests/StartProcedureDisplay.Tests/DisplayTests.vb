@@ -41,6 +41,24 @@ Public Class DisplayTests
                 Profile.StartTime = "24:00:00"
                 Assert.Equal("<TextMessage text1=""PROCEDURE STOPPED"" />", Display.Send(Controller, Profile))
                 Assert.Equal("24:00:00", Form.tbStart.Text)
+
+                Profile.StartTime = Now.AddMinutes(20).ToString("HH:mm:ss")
+                Assert.Equal("<TextMessage text1=""ACK"" />", Display.Send(Controller, Profile, Split:=True))
+                Assert.Equal(Profile.StartTime, Form.tbStart.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelledLogoChoiceKeepsTheLogo()
+        Display.WithDisplay(
+            Sub(Form, Controller)
+                Dim Logo As String = Start_Procedure_Display.My.Settings.LogoPath
+                Dim Cancel As New Timer With {.Interval = 500, .Enabled = True}
+                AddHandler Cancel.Tick, Sub() Application.OpenForms.OfType(Of Form).Last.Close()
+                Form.BuChangeLogo.PerformClick()
+                Cancel.Dispose()
+                Assert.Equal(Logo, Start_Procedure_Display.My.Settings.LogoPath)
+                Assert.Equal(Logo, Form.pbImage.ImageLocation)
             End Sub)
     End Sub
 

@@ -53,5 +53,9 @@ Public Class PartsTests
         Dim Kept As Object = Loaded
         CSerialization.Deserialize(Kept, Name)
         Assert.Same(Loaded, Kept)
+
+        Dim Accented As Object = Display.Procedure(Now, "01:30", "DÉPART")
+        CSerialization.FromXElement(Loaded, CSerialization.ToXElement(Accented))
+        Assert.Equal("DÉPART", Loaded.Title(1))
     End Sub
 End Class
