@@ -89,11 +89,11 @@ Public Class fMain
     Private Sub TStart_Tick(sender As Object, e As EventArgs) Handles TiStart.Tick
         If tbStart.MaskFull = True Then 'detect if time has been inserted
             Dim ok As Boolean = False
-            Dim GlobalStartTime As Long = HmsToM(tbStart.Text) 'get startTime converted in Ms
+            Dim GlobalStartTime As Long = HmsToMilliseconds(tbStart.Text) 'get startTime converted in Ms
             Dim Index As Integer = 1
             While GlobalStartTime < Now.TimeOfDay.TotalMilliseconds And Index < 15 'at start search the first item that is not started
-                If (MsToM(Profile.TimeAdd(Index)) < 2000000000) And Profile.Title(Index + 1) <> "" Then 'if entry is not 00:00:00 and title not ""
-                    GlobalStartTime += MsToM(Profile.TimeAdd(Index)) 'add time to the start time
+                If (MinSecToMilliseconds(Profile.TimeAdd(Index)) < 2000000000) And Profile.Title(Index + 1) <> "" Then 'if entry is not 00:00:00 and title not ""
+                    GlobalStartTime += MinSecToMilliseconds(Profile.TimeAdd(Index)) 'add time to the start time
                     Index += 1
                 Else
                     TiStop.Enabled = True
@@ -103,8 +103,8 @@ Public Class fMain
             End While
 
             While Profile.Show(Index) = False Or Index > 14  'search if nothing is shown in the Timerscreen
-                If (MsToM(Profile.TimeAdd(Index)) < 2000000000) And Profile.Title(Index + 1) <> "" Then
-                    GlobalStartTime += MsToM(Profile.TimeAdd(Index))
+                If (MinSecToMilliseconds(Profile.TimeAdd(Index)) < 2000000000) And Profile.Title(Index + 1) <> "" Then
+                    GlobalStartTime += MinSecToMilliseconds(Profile.TimeAdd(Index))
                     Index += 1
                 Else
                     Exit While
@@ -126,10 +126,10 @@ Public Class fMain
                 If ok Then
                     TiStart.Enabled = False
                     If Index > 1 Then
-                        GlobalStartTime = HmsToM(tbStart.Text)
+                        GlobalStartTime = HmsToMilliseconds(tbStart.Text)
                         Index = 1
                         While Profile.Title(Index + 1) <> "" And Index < 15
-                            GlobalStartTime += MsToM(Profile.TimeAdd(Index))
+                            GlobalStartTime += MinSecToMilliseconds(Profile.TimeAdd(Index))
                             Index += 1
                         End While
                         lPitClosed.Text = """" & Profile.Title(Index) & """" & " IN"
@@ -163,7 +163,7 @@ Public Class fMain
     End Sub
 
 
-    Private Function HmsToM(Time As String) As Long
+    Private Function HmsToMilliseconds(Time As String) As Long
         Try
             Dim Hms As String() = Time.Split(":")
             Return ((CType(Hms(0), Integer) * 3600) + (CType(Hms(1), Integer) * 60) + CType(Hms(2), Integer)) * 1000
@@ -172,10 +172,10 @@ Public Class fMain
         End Try
     End Function
 
-    Private Function MsToM(Time As String) As Long
+    Private Function MinSecToMilliseconds(Time As String) As Long
         Try
-            Dim Ms As String() = Time.Split(":")
-            Return ((CType(Ms(0), Integer) * 60) + CType(Ms(1), Integer)) * 1000
+            Dim MinSec As String() = Time.Split(":")
+            Return ((CType(MinSec(0), Integer) * 60) + CType(MinSec(1), Integer)) * 1000
         Catch ex As Exception
             Return 2000000000
         End Try
