@@ -56,8 +56,6 @@ Partial Public Class fMain
                     CSerialization.FromXElement(Profile, Xe)
                     RefreshTime()
                     If ClientBindingSource.Current Is Nothing Then Continue While
-                    Dim source As ConnectedClient = DirectCast(ClientBindingSource.Current, ConnectedClient)
-                    Dim Stream2 As NetworkStream = client.TcpClient.GetStream
                     Dim Xmsg As XMessage = Nothing
 
                     If Profile.StartTime = "24:00:00" Then
@@ -66,7 +64,7 @@ Partial Public Class fMain
                         Xmsg = New XMessage(<TextMessage text1="ACK"/>)
                     End If
                     Dim BXmsg As Byte() = Xmsg.ToByteArray
-                    Await Stream2.WriteAsync(BXmsg, 0, BXmsg.Length)
+                    Await stream.WriteAsync(BXmsg, 0, BXmsg.Length)
                 End While
             End Using
 
