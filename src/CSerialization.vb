@@ -13,8 +13,6 @@ Public Module CSerialization
             xs.Serialize(sw, obj)
 
             sw.Close()
-        Catch ex As Exception
-            Throw
         Finally
             If sw IsNot Nothing Then sw.Close()
         End Try
